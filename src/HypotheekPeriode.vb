@@ -1,4 +1,4 @@
-Imports ResizableComponent
+Imports SchedulerDummy.ResizableComponent
 
 ''' <summary>
 ''' One part of a mortgage with its own type, rate and length. Calculate fills RentePerMaand,
