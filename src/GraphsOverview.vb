@@ -29,11 +29,11 @@ Public Class GraphsOverview
         ' below. The list style is switched to DropDownList afterwards so users can only pick
         ' listed items.
         ComboGraphType.Text = ComboGraphType.Items(0)
-        ComboGraphType.SelectedItem = 0
+        ComboGraphType.SelectedIndex = 0
         ComboGraphType.DropDownStyle = ComboBoxStyle.DropDownList
         ' Both combos hold the same four items, so either list's first item works here.
         ComboScenarioType.Text = ComboGraphType.Items(0)
-        ComboScenarioType.SelectedItem = 0
+        ComboScenarioType.SelectedIndex = 0
         ComboScenarioType.DropDownStyle = ComboBoxStyle.DropDownList
 
         If Results.Count > 0 Then
@@ -376,7 +376,7 @@ Public Class GraphsOverview
 
         Dim hyp_obj As HypotheekObject
 
-        hyp_obj = Results(index).Simulations(index)
+        hyp_obj = Results(index).Simulations(0)
 
 
         For Each period As HypotheekPeriode In hyp_obj.Periodes
