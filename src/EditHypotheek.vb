@@ -88,7 +88,7 @@ Public Class EditHypotheek
         'What column was being edited
         RemoveHandler e.Control.KeyPress, AddressOf ColFraction_Keypress
         RemoveHandler e.Control.KeyPress, AddressOf ColRente_Keypress
-        RemoveHandler e.Control.Leave, AddressOf Col_TextChanged
+        RemoveHandler e.Control.TextChanged, AddressOf Col_TextChanged
 
         Dim tb = TryCast(e.Control, TextBox)
         If DataGridRenteRegels.CurrentCell.ColumnIndex = 0 Then  ' Desired Column 

@@ -569,7 +569,7 @@ Public Class Scheduler
             If row.Controls.Count > 0 Then
                 HaveValidHypotheek = True
             Else
-                HaveValidHypotheek = False
+                Return False
             End If
         Next
     End Function
