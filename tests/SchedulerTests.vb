@@ -81,7 +81,6 @@ Public Class SchedulerTests
     <Fact>
     Public Sub MortgageRowsAreAddedDuplicatedDeletedAndHighlighted()
         Using main As Scheduler = StartScheduler()
-            main.TextBoxHypotheekSom.Text = "200000"
             main.VoegHypotheekToeToolStripMenuItem.PerformClick()
             Dim second As FlowLayoutPanel = RowAt(main, 1)
             Assert.Single(Blocks(second))
