@@ -11,11 +11,7 @@ Public Module Statistics
     End Function
 
     Public Function U(a As Double, b As Double, count As Integer) As Double()
-        Dim draws(count - 1) As Double
-        For i As Integer = 0 To count - 1
-            draws(i) = U(a, b)
-        Next
-        Return draws
+        Return Draws(count, Function() U(a, b))
     End Function
 
     ''' <summary>
@@ -29,11 +25,11 @@ Public Module Statistics
     End Function
 
     Public Function N(m As Double, s As Double, count As Integer) As Double()
-        Dim draws(count - 1) As Double
-        For i As Integer = 0 To count - 1
-            draws(i) = N(m, s)
-        Next
-        Return draws
+        Return Draws(count, Function() N(m, s))
+    End Function
+
+    Private Function Draws(count As Integer, draw As Func(Of Double)) As Double()
+        Return Enumerable.Range(0, count).Select(Function(i) draw()).ToArray()
     End Function
 
 End Module

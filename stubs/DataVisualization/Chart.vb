@@ -61,6 +61,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         ''' <summary>
+        ''' A series' own colour, or the palette's for its place when it has none.
+        ''' </summary>
+        Private Function SeriesColour(index As Integer) As Color
+            Dim colour As Color = Series(index).Color
+            Return If(colour.IsEmpty, Palette(index Mod Palette.Length), colour)
+        End Function
+
+        ''' <summary>
         ''' The axis's own bounds, or the data's where they are NaN, and the step between labels.
         ''' </summary>
         Private Shared Function Range(axis As Axis, values As IEnumerable(Of Double)) As Double()
@@ -138,7 +146,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim s As Series = Series(index)
                 If s.Points.X.Length = 0 Then Continue For
                 Dim points = s.Points.X.Select(Function(px, i) toPoint(px, s.Points.Y(i))).ToList()
-                Dim colour As Color = If(s.Color.IsEmpty, Palette(index Mod Palette.Length), s.Color)
+                Dim colour As Color = SeriesColour(index)
                 If s.ChartType = SeriesChartType.Area Then
                     points.Add(toPoint(s.Points.X.Last(), baseLine))
                     points.Insert(0, toPoint(s.Points.X.First(), baseLine))
@@ -184,7 +192,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Dim top As Integer = plot.Top + 4
                     For index As Integer = 0 To Series.Count - 1
                         Dim s As Series = Series(index)
-                        Dim colour As Color = If(s.Color.IsEmpty, Palette(index Mod Palette.Length), s.Color)
+                        Dim colour As Color = SeriesColour(index)
                         Dim nameWidth As Integer = TextRenderer.MeasureText(s.Name, Font).Width
                         Using brush As New SolidBrush(colour)
                             g.FillRectangle(brush, plot.Right - nameWidth - 24, top + 3, 14, Font.Height - 6)
