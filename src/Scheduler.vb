@@ -312,6 +312,7 @@ Public Class Scheduler
 
     Private Sub TextBoxHypotheekSom_TextChanged(sender As Object, e As EventArgs) Handles TextBoxHypotheekSom.TextChanged
         FormatCurrencyBox(sender)
+        EnableCalculateButton()
     End Sub
 
     ''' <summary>
@@ -348,8 +349,6 @@ Public Class Scheduler
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
-        ' KeyPress fires before the key is applied to the text, so this check sees the text as it
-        ' was before this keystroke.
         EnableCalculateButton()
     End Sub
 
@@ -576,6 +575,7 @@ Public Class Scheduler
 
     Private Sub TextBoxWaardeWoning_TextChanged(sender As Object, e As EventArgs) Handles TextBoxWaardeWoning.TextChanged
         FormatCurrencyBox(sender)
+        EnableCalculateButton()
     End Sub
 
     ''' <summary>
@@ -696,6 +696,7 @@ Public Class Scheduler
     End Sub
 
     Private Sub TextBoxVariabeleRente_TextChanged(sender As Object, e As EventArgs) Handles TextBoxVariabeleRente.TextChanged
+        EnableCalculateButton()
     End Sub
 
 
@@ -726,6 +727,7 @@ Public Class Scheduler
     End Sub
 
     Private Sub TextBoxDertigVastRente_TextChanged(sender As Object, e As EventArgs) Handles TextBoxDertigVastRente.TextChanged
+        EnableCalculateButton()
     End Sub
 
     Private Sub TextBoxDertigVastRente_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxDertigVastRente.KeyPress

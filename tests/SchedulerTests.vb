@@ -60,18 +60,20 @@ Public Class SchedulerTests
                 Assert.Equal("€ 1.234.567", main.TextBoxWaardeWoning.Text)
                 Assert.True(main.ButtonBereken.Enabled)
 
-                ' A rate that does not parse disables it.
-                main.TextBoxVariabeleRente.Text = "-"
-                main.ButtonCopyDown.PerformClick()
+                ' Emptying a rate disables it, as soon as the text changes.
+                main.TextBoxVariabeleRente.Text = ""
                 Assert.False(main.ButtonBereken.Enabled)
                 main.TextBoxVariabeleRente.Text = "1,5"
+                Assert.True(main.ButtonBereken.Enabled)
 
                 ' So does an empty amount: the box keeps only the symbol.
-                main.TextBoxWaardeWoning.Text = ""
-                Assert.Equal("€ ", main.TextBoxWaardeWoning.Text)
-                main.ButtonCopyUp.PerformClick()
+                main.TextBoxHypotheekSom.Text = ""
                 Assert.Equal("€ ", main.TextBoxHypotheekSom.Text)
                 Assert.False(main.ButtonBereken.Enabled)
+                main.TextBoxHypotheekSom.Text = "25"
+                Assert.True(main.ButtonBereken.Enabled)
+                main.ButtonCopyUp.PerformClick()
+                Assert.Equal("€ 1.234.567", main.TextBoxHypotheekSom.Text)
             End Using
         Finally
             Thread.CurrentThread.CurrentCulture = culture
