@@ -53,7 +53,7 @@ Public Class HypotheekPeriode
     Me.StartSomPeriode = StartSomVoorPeriode
     Me.PeriodesTotEinde = PeriodesTotEindeHypotheek
     Me.MaandRente = Maandrente
-    Me.HypotheekRegels = HypotheekRenteRegels
+    Me.HypotheekRegels = If(HypotheekRenteRegels, New List(Of HypotheekRegel))
     Me.RenteType = rentetype
     Me.WoningWaarde = woningwaarde
 
@@ -66,7 +66,7 @@ Public Class HypotheekPeriode
     Me.StartSomPeriode = 0
     Me.PeriodesTotEinde = 0
     Me.MaandRente = 0
-    Me.HypotheekRegels = Nothing
+    Me.HypotheekRegels = New List(Of HypotheekRegel)
     Me.RenteType = HypotheekRenteType.Vast
     Me.WoningWaarde = 0
 

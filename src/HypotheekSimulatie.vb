@@ -128,8 +128,8 @@ Public Class HypotheekSimulatie
             ' Per-simulation monthly amount, interest plus repayment, indexed like the arrays
             ' above.
             bedraghypo = MaandbedragPerMaand(h.RentePerMaand, h.AflossingPerMaand)
-            If bedraghypo.Min < minBedrag Then
-                minBedrag = bedraghypo.Min
+            If bedraghypo.Skip(1).Min < minBedrag Then
+                minBedrag = bedraghypo.Skip(1).Min
             End If
             If bedraghypo.Max > maxBedrag Then
                 maxBedrag = bedraghypo.Max

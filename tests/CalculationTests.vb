@@ -7,9 +7,7 @@ Imports SchedulerDummy.ResizableComponent
 Public Class CalculationTests
 
     Private Shared Function Periode(type As HypotheekType, maandRente As Double, looptijd As Integer, Optional regels As List(Of HypotheekRegel) = Nothing) As HypotheekPeriode
-        Return New HypotheekPeriode With {
-            .HypotheekType = type, .MaandRente = maandRente, .Looptijd = looptijd,
-            .WoningWaarde = 200000, .HypotheekRegels = If(regels, New List(Of HypotheekRegel))}
+        Return New HypotheekPeriode(type, 0, 0, maandRente, looptijd, 200000, HypotheekRenteType.Vast, regels)
     End Function
 
     Private Shared Function Bereken(startSom As Double, ParamArray periodes As HypotheekPeriode()) As HypotheekObject
@@ -72,6 +70,11 @@ Public Class CalculationTests
         block.AddHypotheekRegel(0.7, 0.012)
         Dim lineair = Bereken(130000, Periode(HypotheekType.Lineair, 0.03 / 12, 120, block.GetHypotheekRegels()))
         Assert.Equal(130000 * 0.012 / 12, lineair.RentePerMaand(1), 6)
+
+        ' A period made without rules keeps its own rate.
+        Dim zonderRegels As New HypotheekPeriode With {.Looptijd = 12, .MaandRente = 0.001, .StartSomPeriode = 1000, .PeriodesTotEinde = 12, .WoningWaarde = 2000}
+        Assert.True(zonderRegels.Calculate())
+        Assert.Equal(1, zonderRegels.RentePerMaand(0), 6)
     End Sub
 
     <Fact>
@@ -96,6 +99,8 @@ Public Class CalculationTests
         Assert.Equal(100, simulatie.MinRentePerMaand(5), 6)
         Assert.Equal(200, simulatie.MeanRentePerMaand(5), 6)
         Assert.Equal(300, simulatie.MaxBedragPerMaand(5), 6)
+        ' The starting month pays nothing and is no monthly amount.
+        Assert.Equal(100, simulatie.MinMaandBedrag, 6)
         Assert.Equal(1200, simulatie.MinTotaalRente, 6)
         Assert.Equal(2400, simulatie.MeanTotaalRente, 6)
         Assert.Equal(3600, simulatie.MaxTotaalRente, 6)
