@@ -85,7 +85,7 @@ Public Class GraphsOverview
         ' Blocks stay on one row, and AutoScroll gives a horizontal scrollbar when the periods do
         ' not fit.
         SummaryFlowLayout.WrapContents = False
-        RefreshSummaryFlow(0)
+        If Results.Count > 0 Then RefreshSummaryFlow(0)
 
     End Sub
 
@@ -205,6 +205,7 @@ Public Class GraphsOverview
 
         ' SelectedIndex is -1 when nothing is selected, so the first scenario is shown instead.
         If index < 0 Then index = 0
+        If Results.Count = 0 Then Exit Sub
 
         Dim simulatie As HypotheekSimulatie = Results(index)
 

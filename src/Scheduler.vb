@@ -465,7 +465,7 @@ Public Class Scheduler
                         periode.HypotheekRegels = ahypotheekblock.GetHypotheekRegels()
                         obj.AddPeriode(periode)
                         periode = Nothing
-                        timeCounterMortgage = timeCounterMortgage + ahypotheekblock.GetLooptijdJaar() * 12 - 1
+                        timeCounterMortgage = timeCounterMortgage + ahypotheekblock.GetLooptijdJaar() * 12
                     Next ahypotheekblock
 
                     obj.Calculate()

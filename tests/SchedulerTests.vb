@@ -216,6 +216,8 @@ Public Class SchedulerTests
                         Assert.Equal(0, results.ComboGraphType.SelectedIndex)
                         Assert.Equal(0, results.ComboScenarioType.SelectedIndex)
                         Assert.Single(results.SummaryFlowLayout.Controls)
+                        ' The later period takes the rates from month 60 on, where the first ends.
+                        Assert.Equal(results.R1(0).Skip(60), results.Results(1).Simulations(0).Periodes(1).R1)
 
                         results.ComboScenario.SelectedIndex = 1
                         Assert.Equal(2, results.SummaryFlowLayout.Controls.Count)
@@ -227,6 +229,13 @@ Public Class SchedulerTests
                         Assert.Equal(2, results.ChartResults.Series.Count)
                     End Sub,
                     AddressOf main.ButtonBereken.PerformClick)
+            End Using
+
+            ' A results window without scenarios opens empty.
+            Using empty As New GraphsOverview With {.Results = New List(Of HypotheekSimulatie)}
+                empty.Show()
+                Assert.True(empty.Visible)
+                Assert.Empty(empty.SummaryFlowLayout.Controls)
             End Using
         Finally
             Settings.NumSims = numSims
