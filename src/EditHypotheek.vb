@@ -111,6 +111,8 @@ Public Class EditHypotheek
             Dim valid As Boolean = CheckRenteFormat(tb2.Text)
             If Not valid Then
                 tb2.BackColor = Color.Red
+            Else
+                tb2.BackColor = DataGridRenteRegels.DefaultCellStyle.BackColor
             End If
         End If
     End Sub
@@ -247,9 +249,12 @@ Public Class EditHypotheek
                     Case 0 : .SetRenteType(ResizableComponent.HypotheekRenteType.Vast)
                     Case 1 : .SetRenteType(ResizableComponent.HypotheekRenteType.Variabel)
                 End Select
-                .SetLooptijdJaar(Integer.Parse(TextBoxLooptijd.Text))
+                ' A box that holds no number, such as an empty box or a lone minus sign, keeps the stored value.
+                Dim looptijdJaar As Integer
+                Dim startRente As Double
+                If Integer.TryParse(TextBoxLooptijd.Text, looptijdJaar) Then .SetLooptijdJaar(looptijdJaar)
                 ' An entry of 3.5 is stored as 0.035.
-                .SetRente(Double.Parse(TextBoxStartRente.Text) / 100)
+                If Double.TryParse(TextBoxStartRente.Text, startRente) Then .SetRente(startRente / 100)
                 .SetSimuleerStartRente(CheckBoxStartRente.Checked)
 
                 ' The list is cleared first, so after saving the grid rows are the only

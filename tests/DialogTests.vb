@@ -35,6 +35,14 @@ Public Class DialogTests
             Assert.Equal(Color.Red, rente.Style.BackColor)
             rente.Value = (1.9).ToString()
             Assert.NotEqual(Color.Red, rente.Style.BackColor)
+            ' So does the box the rule is typed in.
+            dialog.DataGridRenteRegels.BeginEdit(True)
+            Dim box As TextBox = dialog.DataGridRenteRegels.EditingControl
+            box.Text = "1,"
+            Assert.Equal(Color.Red, box.BackColor)
+            box.Text = (1.9).ToString()
+            Assert.NotEqual(Color.Red, box.BackColor)
+            dialog.DataGridRenteRegels.EndEdit()
 
             dialog.ComboType.SelectedIndex = 2
             dialog.ComboRenteType.SelectedIndex = 1
@@ -52,6 +60,15 @@ Public Class DialogTests
             Assert.Equal(0.8, regel.Ratio, 9)
             Assert.Equal(0.019D, regel.Rente)
             Assert.Equal("Aflossingsvrij", block.LabelHypotheekType.Text)
+
+            ' A term or start rate left without a number keeps what the block had.
+            Dim again As New EditHypotheek With {.LinkedBlock = block}
+            again.Show()
+            again.TextBoxLooptijd.Text = ""
+            again.TextBoxStartRente.Text = "-"
+            again.Close()
+            Assert.Equal(12, block.GetLooptijdJaar())
+            Assert.Equal(0.04, block.GetRente(), 9)
         End Using
     End Sub
 
