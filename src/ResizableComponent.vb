@@ -302,7 +302,7 @@ Public Class ResizableComponent
     End Sub
 
     Private Sub ResizableComponent_MouseEnter(sender As Object, e As EventArgs) Handles Me.MouseEnter
-        If MousePosition.X > Me.Location.X + Me.Width - 25 And MousePosition.X <= Me.Location.X + Me.Width Then
+        If MousePosition.X > Me.PointToScreen(Point.Empty).X + Me.Width - 25 And MousePosition.X <= Me.PointToScreen(Point.Empty).X + Me.Width Then
             Me.Cursor = Cursors.SizeWE
         Else
             Me.Cursor = Cursors.Hand
@@ -347,6 +347,9 @@ Public Class ResizableComponent
 
     Private Sub DrawSelectBox()
         Dim g As Graphics = Me.CreateGraphics
+        g.Dispose()
+        ' The tint starts from the base colour, so a block that is already selected gets no darker.
+        Me.BackColor = currentColor
         Dim clr As ColorConversion.RGB = EdgeShade(0.1)
 
         Me.BackColor = Color.FromArgb(clr.R, clr.G, clr.B)
@@ -357,6 +360,7 @@ Public Class ResizableComponent
     End Sub
     Private Sub DrawEdge()
         Dim g As Graphics = Me.CreateGraphics
+        g.Dispose()
         Dim clr As ColorConversion.RGB = EdgeShade(0.3)
 
     End Sub
