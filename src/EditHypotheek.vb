@@ -106,13 +106,13 @@ Public Class EditHypotheek
         End If
     End Sub
     Friend Sub Col_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim tb2 As TextBox = TryCast(sender, TextBox)
-        If tb2 IsNot Nothing Then
-            Dim valid As Boolean = CheckRenteFormat(tb2.Text)
+        Dim tb As TextBox = TryCast(sender, TextBox)
+        If tb IsNot Nothing Then
+            Dim valid As Boolean = CheckRenteFormat(tb.Text)
             If Not valid Then
-                tb2.BackColor = Color.Red
+                tb.BackColor = Color.Red
             Else
-                tb2.BackColor = DataGridRenteRegels.DefaultCellStyle.BackColor
+                tb.BackColor = DataGridRenteRegels.DefaultCellStyle.BackColor
             End If
         End If
     End Sub

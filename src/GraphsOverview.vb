@@ -123,10 +123,9 @@ Public Class GraphsOverview
                 periode(j) = j
             Next
 
-            ' ybounds is the lower Y bound and xbounds the upper Y bound, despite the names. Both
-            ' start at 0, so the axis always includes zero.
-            Dim ybounds As Double = 0.0
-            Dim xbounds As Double = 0.0
+            ' Both bounds start at 0, so the axis always includes zero.
+            Dim lbound_y_axis As Double = 0.0
+            Dim ubound_y_axis As Double = 0.0
 
             For Each rente360 In R360
                 Dim r = ResizeToPercentage(rente360)
@@ -146,20 +145,20 @@ Public Class GraphsOverview
                 ' Legends are cleared so the many grey simulation paths get no legend entries.
                 .Legends.Clear()
 
-                If r.Min < ybounds Then
-                    ybounds = r.Min
+                If r.Min < lbound_y_axis Then
+                    lbound_y_axis = r.Min
                 End If
 
 
-                If r.Max > xbounds Then
-                    xbounds = r.Max
+                If r.Max > ubound_y_axis Then
+                    ubound_y_axis = r.Max
                 End If
 
                 i += 1
             Next
 
-            If ybounds > 0 Then
-                ybounds = 0
+            If lbound_y_axis > 0 Then
+                lbound_y_axis = 0
             End If
 
             Dim gridxMinor As Grid = New Grid()
@@ -189,8 +188,8 @@ Public Class GraphsOverview
                 ' path, and its length sets the X axis end.
                 .AxisX.Maximum = rente360.Count
 
-                .AxisY.Minimum = ybounds
-                .AxisY.Maximum = xbounds
+                .AxisY.Minimum = lbound_y_axis
+                .AxisY.Maximum = ubound_y_axis
                 .AxisY.MinorGrid = gridyMinor
                 .AxisY.MajorGrid = gridyMajor
                 .AxisY.Interval = 2
@@ -652,38 +651,38 @@ Public Class GraphsOverview
     ''' </summary>
     Private Function AddBlock(row As FlowLayoutPanel)
 
-        Dim resize As ResizableComponent = Nothing
+        Dim newBlock As ResizableComponent = Nothing
 
-        Dim rows = row.Controls.Count
+        Dim noControls = row.Controls.Count
 
         Me.SuspendLayout()
 
-        If (resize Is Nothing) Then
-            resize = New ResizableComponent
+        If (newBlock Is Nothing) Then
+            newBlock = New ResizableComponent
 
-            If rows > 0 Then
-                Dim ctrlClicked As Control = row.Controls(rows - 1)
-                resize.Left = ctrlClicked.Location.X + ctrlClicked.Width + 20
-                resize.Top = ctrlClicked.Location.Y
+            If noControls > 0 Then
+                Dim lastBlock As Control = row.Controls(noControls - 1)
+                newBlock.Left = lastBlock.Location.X + lastBlock.Width + 20
+                newBlock.Top = lastBlock.Location.Y
             Else
-                resize.Left = 2
-                resize.Top = 2
+                newBlock.Left = 2
+                newBlock.Top = 2
             End If
 
             ' Every block has the same fixed height in pixels.
-            resize.Height = blockHeight
-            resize.Margin = New Padding(2, 2, 5, 2)
-            resize.BackColor = Color.AliceBlue
-            row.Controls.Add(resize)
+            newBlock.Height = blockHeight
+            newBlock.Margin = New Padding(2, 2, 5, 2)
+            newBlock.BackColor = Color.AliceBlue
+            row.Controls.Add(newBlock)
 
         Else
-            row.Controls.Remove(resize)
-            resize = Nothing
+            row.Controls.Remove(newBlock)
+            newBlock = Nothing
         End If
 
         Me.ResumeLayout()
 
-        Return resize
+        Return newBlock
     End Function
 
     Private Sub ComboScenarioType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboScenarioType.SelectedIndexChanged

@@ -120,7 +120,7 @@ Public Class HypotheekObject
             periodeCount += p.Looptijd
             p.StartSomPeriode = currentStartSom
             p.Calculate()
-            currentStartSom = p.SomeAanEindePeriode
+            currentStartSom = p.SomAanEindePeriode
             For i As Integer = 0 To p.Looptijd - 1
                 _totaalbedrag(index + i) = p.Restbedrag(i)
                 _rentePerMaand(index + i) = p.RentePerMaand(i)

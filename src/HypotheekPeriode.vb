@@ -254,7 +254,7 @@ Public Class HypotheekPeriode
     End Get
   End Property
 
-  ReadOnly Property SomeAanEindePeriode As Double
+  ReadOnly Property SomAanEindePeriode As Double
     Get
       Return _somEindePeriode
     End Get

@@ -21,7 +21,7 @@ Public Class HypotheekSimulatie
     Private _MaxRentePerMaand() As Double
     Private _MeanRentePerMaand() As Double
 
-    Private _lh As List(Of HypotheekObject) = Nothing
+    Private _simulations As List(Of HypotheekObject) = Nothing
 
     'Metadata 
     Private _minTotaalRente As Double
@@ -78,8 +78,8 @@ Public Class HypotheekSimulatie
         Dim minTotRente As Double = System.Double.MaxValue
         Dim maxTotRente As Double = 0
         Dim meanTotRente As Double = 0
-        ' jaar counts the simulations and is the divisor for every mean.
-        Dim jaar As Integer = 0
+        ' aantalSimulaties counts the simulations and is the divisor for every mean.
+        Dim aantalSimulaties As Integer = 0
 
         Dim h As HypotheekObject
         Dim totTotRente As Double
@@ -114,7 +114,7 @@ Public Class HypotheekSimulatie
             ' Total interest over the whole loan; index 0 adds 0.
             totTotRente = h.RentePerMaand.Sum
             meanTotRente += totTotRente
-            jaar += 1
+            aantalSimulaties += 1
             ' Ends up holding the month indices of the last simulation.
             PeriodenMaanden = h.PeriodeMaanden
 
@@ -164,13 +164,13 @@ Public Class HypotheekSimulatie
         ' Sums become means over the simulations. Example: month 5 amounts of 800, 900 and 1000 in
         ' three simulations give 900.
         For i = 0 To ti
-            _MeanBedragPerMaand(i) /= jaar
-            _MeanHypotheekWaarde(i) /= jaar
-            _MeanAflossingPerMaand(i) /= jaar
-            _MeanRentePerMaand(i) /= jaar
+            _MeanBedragPerMaand(i) /= aantalSimulaties
+            _MeanHypotheekWaarde(i) /= aantalSimulaties
+            _MeanAflossingPerMaand(i) /= aantalSimulaties
+            _MeanRentePerMaand(i) /= aantalSimulaties
         Next
 
-        meanTotRente /= jaar
+        meanTotRente /= aantalSimulaties
 
         _maxTotaalRente = maxTotRente
         _minTotaalRente = minTotRente
@@ -264,10 +264,10 @@ Public Class HypotheekSimulatie
 
     Property Simulations As List(Of HypotheekObject)
         Get
-            Return _lh
+            Return _simulations
         End Get
         Set(value As List(Of HypotheekObject))
-            _lh = value
+            _simulations = value
         End Set
     End Property
 

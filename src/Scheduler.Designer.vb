@@ -38,7 +38,7 @@ Partial Class Scheduler
         Me.VeranderTypeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AnnuitairToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LineairToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VariabelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AflossingsvrijToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RenteTypeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.VastToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.VariabelToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -158,7 +158,7 @@ Partial Class Scheduler
         '
         'VeranderTypeToolStripMenuItem
         '
-        Me.VeranderTypeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnnuitairToolStripMenuItem, Me.LineairToolStripMenuItem, Me.VariabelToolStripMenuItem})
+        Me.VeranderTypeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnnuitairToolStripMenuItem, Me.LineairToolStripMenuItem, Me.AflossingsvrijToolStripMenuItem})
         Me.VeranderTypeToolStripMenuItem.Name = "VeranderTypeToolStripMenuItem"
         Me.VeranderTypeToolStripMenuItem.Size = New System.Drawing.Size(203, 24)
         Me.VeranderTypeToolStripMenuItem.Text = "Verander type"
@@ -175,11 +175,11 @@ Partial Class Scheduler
         Me.LineairToolStripMenuItem.Size = New System.Drawing.Size(173, 26)
         Me.LineairToolStripMenuItem.Text = "Lineair"
         '
-        'VariabelToolStripMenuItem
+        'AflossingsvrijToolStripMenuItem
         '
-        Me.VariabelToolStripMenuItem.Name = "VariabelToolStripMenuItem"
-        Me.VariabelToolStripMenuItem.Size = New System.Drawing.Size(173, 26)
-        Me.VariabelToolStripMenuItem.Text = "Aflossingvrij"
+        Me.AflossingsvrijToolStripMenuItem.Name = "AflossingsvrijToolStripMenuItem"
+        Me.AflossingsvrijToolStripMenuItem.Size = New System.Drawing.Size(173, 26)
+        Me.AflossingsvrijToolStripMenuItem.Text = "Aflossingvrij"
         '
         'RenteTypeToolStripMenuItem
         '
@@ -489,7 +489,7 @@ Partial Class Scheduler
     Friend WithEvents VeranderTypeToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents AnnuitairToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents LineairToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents VariabelToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AflossingsvrijToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents StandaardLooptijdToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents JaarToolStripMenuItem1jaar As ToolStripMenuItem
     Friend WithEvents JaarToolStripMenuItem10jaar As ToolStripMenuItem

@@ -236,35 +236,35 @@ Public Class Scheduler
         End With
     End Sub
 
-    Private Sub VariabelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VariabelToolStripMenuItem.Click
+    Private Sub AflossingsvrijToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AflossingsvrijToolStripMenuItem.Click
         With rightClickedBlock
             .SetHypotheekType(ResizableComponent.HypotheekType.Aflossingsvrij)
             .RemoveSelection()
         End With
     End Sub
 
-    Private Sub JaarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem1jaar.Click
+    Private Sub JaarToolStripMenuItem1jaar_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem1jaar.Click
         With rightClickedBlock
             .SetLooptijdJaar(1)
             .RemoveSelection()
         End With
     End Sub
 
-    Private Sub JaarToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem10jaar.Click
+    Private Sub JaarToolStripMenuItem10jaar_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem10jaar.Click
         With rightClickedBlock
             .SetLooptijdJaar(10)
             .RemoveSelection()
         End With
     End Sub
 
-    Private Sub JaarToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem20jaar.Click
+    Private Sub JaarToolStripMenuItem20jaar_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem20jaar.Click
         With rightClickedBlock
             .SetLooptijdJaar(20)
             .RemoveSelection()
         End With
     End Sub
 
-    Private Sub JaarToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem30jaar.Click
+    Private Sub JaarToolStripMenuItem30jaar_Click(sender As Object, e As EventArgs) Handles JaarToolStripMenuItem30jaar.Click
         With rightClickedBlock
             .SetLooptijdJaar(30)
             .RemoveSelection()
@@ -388,9 +388,9 @@ Public Class Scheduler
         Dim R1 As Double()
         Dim Tau As Double()
         Dim ID, idx As Integer
-        Dim hypotheekofanderesimu As HypotheekSimulatie
+        Dim simulatie As HypotheekSimulatie
         Dim listHypotheekSimulatie As List(Of HypotheekSimulatie) = New List(Of HypotheekSimulatie)
-        Dim ReturnStep As Integer = My.Settings.NumSims
+        Dim aantalSimulaties As Integer = My.Settings.NumSims
         Dim R360List As List(Of Double()) = New List(Of Double())
         Dim R1List As List(Of Double()) = New List(Of Double())
         Dim TauList As List(Of Double()) = New List(Of Double())
@@ -399,18 +399,18 @@ Public Class Scheduler
         Dim FixedInterest As Double = Double.Parse(TextBoxDertigVastRente.Text) / 100.0
         Dim VariabeleRente As Double = Double.Parse(TextBoxVariabeleRente.Text) / 100.0
         ' Used only for the progress text, e.g. NumSims 1000 with 3 rows gives 3000 steps.
-        Dim totalcalcs As Integer = ReturnStep * RowContainer.Controls.Count
+        Dim totalcalcs As Integer = aantalSimulaties * RowContainer.Controls.Count
 
         Dim calcNumber As Integer = 0
         ' MaxLength is 0 when there are no rows or all rows are empty. In that case nothing is
         ' simulated and no results window opens.
         If MaxLength > 0 Then
-            SetStatus("Berekening: rentesimulaties (" & ReturnStep.ToString() & "x)")
+            SetStatus("Berekening: rentesimulaties (" & aantalSimulaties.ToString() & "x)")
             ' All rate paths are generated once, before any row is calculated, so every row is run
-            ' against the same ReturnStep scenarios and the rows stay comparable. Each path is
+            ' against the same aantalSimulaties scenarios and the rows stay comparable. Each path is
             ' sized to MaxLength, the month count of the longest row, which bounds the Subset
             ' indexes below.
-            For ID = 1 To ReturnStep
+            For ID = 1 To aantalSimulaties
                 R360 = rentePrognose.Brownian(FixedInterest, rentePrognose.UJumps(0.001, 0.007, 3, MaxLength), MaxLength, False)
                 R1 = rentePrognose.ShortTermFromLongTerm(VariabeleRente, R360)
                 Tau = Statistics.U(300, 500, MaxLength)
@@ -423,9 +423,9 @@ Public Class Scheduler
 
             calcNumber = 1
             For Each ahypotheekrow In RowContainer.Controls
-                hypotheekofanderesimu = New HypotheekSimulatie
+                simulatie = New HypotheekSimulatie
                 Dim ListHyp As List(Of HypotheekObject) = New List(Of HypotheekObject)
-                For idx = 1 To ReturnStep
+                For idx = 1 To aantalSimulaties
                     SetStatus("Hypotheekberekening " & calcNumber.ToString() & " uit " & totalcalcs.ToString())
                     calcNumber += 1
                     ' The lists are zero-based while idx runs from 1. Path idx-1 is reused for
@@ -440,7 +440,7 @@ Public Class Scheduler
                     ' The box text includes the currency symbol and group separators, so it must
                     ' go through StripNumber before parsing, e.g. "€ 250.000" becomes 250000.
                     obj.StartSom = Double.Parse(StripNumber(TextBoxHypotheekSom.Text))
-                    hypotheekofanderesimu.StartSom = obj.StartSom
+                    simulatie.StartSom = obj.StartSom
                     For Each ahypotheekblock In ahypotheekrow.Controls
                         periode = New HypotheekPeriode
                         ' Terms are stored in years, while the rate arrays are indexed per month,
@@ -472,9 +472,9 @@ Public Class Scheduler
                     ListHyp.Add(obj)
                     obj = Nothing
                 Next idx
-                hypotheekofanderesimu.Simulations = ListHyp
-                listHypotheekSimulatie.Add(hypotheekofanderesimu)
-                hypotheekofanderesimu = Nothing
+                simulatie.Simulations = ListHyp
+                listHypotheekSimulatie.Add(simulatie)
+                simulatie = Nothing
                 ListHyp = Nothing
             Next
 
