@@ -40,10 +40,9 @@ Public Class EditHypotheek
 
     Private Sub TextBoxStartRente_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxStartRente.KeyPress
         'Allow: numbers, Minus sign, first group separator, control characters
-        Dim ci As New CultureInfo(CultureInfo.CurrentCulture.Name)
         ' The separator comes from the currency format of the current culture, so it is "," or "."
         ' depending on the machine.
-        Dim decimalSeparator As Char = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo).CurrencyDecimalSeparator
+        Dim decimalSeparator As Char = NumberFormatInfo.CurrentInfo.CurrencyDecimalSeparator
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "-" AndAlso Not e.KeyChar = decimalSeparator Then
             e.Handled = True
@@ -120,8 +119,7 @@ Public Class EditHypotheek
 
     Private Sub ColFraction_Keypress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         'Allow: numbers, decimal separator, control characters
-        Dim ci As New CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim decimalSeparator As Char = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo).CurrencyDecimalSeparator
+        Dim decimalSeparator As Char = NumberFormatInfo.CurrentInfo.CurrencyDecimalSeparator
 
         ' The fraction column allows no minus sign, unlike the rate column.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = decimalSeparator Then
@@ -135,8 +133,7 @@ Public Class EditHypotheek
     End Sub
     Private Sub ColRente_Keypress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         'Allow: numbers, Minus sign, first group separator, control characters
-        Dim ci As New CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim decimalSeparator As Char = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo).CurrencyDecimalSeparator
+        Dim decimalSeparator As Char = NumberFormatInfo.CurrentInfo.CurrencyDecimalSeparator
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = decimalSeparator AndAlso Not e.KeyChar = "-" Then
             e.Handled = True
@@ -320,13 +317,11 @@ Public Class EditHypotheek
 
     Private Sub DataGridRenteRegels_CellLeave(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridRenteRegels.CellLeave
         lastCell = DataGridRenteRegels.CurrentCell
-        Dim numNulls As Integer = 0
         ' Every cell in the row being left is checked, not just the cell itself, so a half-filled
         ' row shows its empty partner in red.
         For Each tmpCell As DataGridViewCell In DataGridRenteRegels.Rows(lastCell.RowIndex).Cells
             If String.IsNullOrWhiteSpace(CStr(tmpCell.FormattedValue)) Then
                 tmpCell.Style.BackColor = Color.Red
-                numNulls += 1
             Else
                 tmpCell.Style.BackColor = DataGridRenteRegels.DefaultCellStyle.BackColor
             End If

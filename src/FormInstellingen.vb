@@ -17,7 +17,7 @@ Public Class FormInstellingen
 
         InitializeComponent()
 
-        NumberOfSimulations = CInt(My.Settings.NumSims)
+        NumberOfSimulations = My.Settings.NumSims
     End Sub
 
   

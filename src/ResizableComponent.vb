@@ -397,7 +397,6 @@ Public Class ResizableComponent
     ''' </summary>
     Private Function EdgeShade(Optional shade As Double = 0.05) As ColorConversion.RGB
         Dim hsl As ColorConversion.HSL
-        Dim hslGray As Color
 
         Dim newH, newL, newS As Single
 
@@ -410,8 +409,6 @@ Public Class ResizableComponent
         hsl.H = newH
         hsl.S = newS
         hsl.L = newL
-
-        hslGray = Nothing
 
         newL = newL - (shade)
 

@@ -322,8 +322,7 @@ Public Class Scheduler
     ''' </summary>
     Private Sub FormatCurrencyBox(sender As Object)
         'Format the input to currency
-        Dim culture As CultureInfo = New System.Globalization.CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim numberformatinfo As NumberFormatInfo = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo)
+        Dim numberformatinfo As NumberFormatInfo = NumberFormatInfo.CurrentInfo
 
         Dim currencySymbol As String
         currencySymbol = numberformatinfo.CurrencySymbol
@@ -594,8 +593,7 @@ Public Class Scheduler
     ''' returned unchanged.
     ''' </summary>
     Function AddCommas(stringIn As String) As String
-        Dim culture As CultureInfo = New System.Globalization.CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim numberformatinfo As NumberFormatInfo = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo)
+        Dim numberformatinfo As NumberFormatInfo = NumberFormatInfo.CurrentInfo
         Dim reversed As String
         Dim outString As String
         Dim idx As Integer
@@ -701,8 +699,7 @@ Public Class Scheduler
 
 
     Private Sub TextBoxVariabeleRente_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxVariabeleRente.KeyPress
-        Dim culture As CultureInfo = New System.Globalization.CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim numberformatinfo As NumberFormatInfo = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo)
+        Dim numberformatinfo As NumberFormatInfo = NumberFormatInfo.CurrentInfo
         ' The allowed separator follows the current culture, matching what Double.Parse expects
         ' later. One minus sign and one separator are accepted, checked against the text before
         ' this key.
@@ -731,8 +728,7 @@ Public Class Scheduler
     End Sub
 
     Private Sub TextBoxDertigVastRente_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxDertigVastRente.KeyPress
-        Dim culture As CultureInfo = New System.Globalization.CultureInfo(CultureInfo.CurrentCulture.Name)
-        Dim numberformatinfo As NumberFormatInfo = CType(NumberFormatInfo.CurrentInfo.Clone(), NumberFormatInfo)
+        Dim numberformatinfo As NumberFormatInfo = NumberFormatInfo.CurrentInfo
         Dim dec As Char = numberformatinfo.CurrencyDecimalSeparator
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso
