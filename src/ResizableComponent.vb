@@ -147,14 +147,13 @@ Public Class ResizableComponent
     Public Sub SetHypotheekType(h As HypotheekType)
         Hypotheek = h
 
-        ' These cases match the enum values 0, 1 and 2. Any other value leaves BackColor
-        ' unchanged.
+        ' Any other value leaves BackColor unchanged.
         Select Case Hypotheek
-            Case 0
+            Case HypotheekType.Annuitair
                 Me.BackColor = Color.AliceBlue
-            Case 1
+            Case HypotheekType.Lineair
                 Me.BackColor = Color.PeachPuff
-            Case 2
+            Case HypotheekType.Aflossingsvrij
                 Me.BackColor = Color.LightPink
         End Select
 
