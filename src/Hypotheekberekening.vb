@@ -45,8 +45,8 @@ Module HypotheekBerekening
     Dim n As Integer = PeriodesTotAfgelost
     Dim k As Integer = HuidigePeriode
     Dim an As Double = Annuiteit(A, r, n)
-    ' The repayment grows by a factor 1 + r each month. In the example above, month 1 repays
-    ' 599.55 - 500 = 99.55.
+    ' The repayment grows by a factor 1 + r each month. For 100000 at r = 0.005 over 360 months,
+    ' month 1 repays 599.55 - 500 = 99.55.
     Return (1 + r) ^ (k - 1) * (an - r * A)
   End Function
 

@@ -147,10 +147,10 @@ Public Class Scheduler
     End Sub
 
     Private Sub LaunchEditWindow(sender As Object)
-        Dim EditHypotheek As EditHypotheek = New EditHypotheek With {
+        Dim EditForm As EditHypotheek = New EditHypotheek With {
             .LinkedBlock = TryCast(sender, ResizableComponent)
         }
-        If EditHypotheek.ShowDialog() = DialogResult.OK Then
+        If EditForm.ShowDialog() = DialogResult.OK Then
             rightClickedBlock.RemoveSelection()
         End If
     End Sub
